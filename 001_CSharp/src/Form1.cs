@@ -1037,9 +1037,9 @@ namespace CSharp
                     MessageBox.Show(FIOCR1.Text);
                 
             }
-            catch (Exception)
+            catch (Exception exc)
             {
-                MessageBox.Show("Nothing selected. Select text with your mouse, and click Process");
+                MessageBox.Show("Error opening file. " + exc.Message);
             } 
             finally 
             {
@@ -1055,7 +1055,7 @@ namespace CSharp
             try
             {
                 // myAbort is set only if Process_Abort returns without throwing. Any exception is
-                // swallowed, and the buttons are re-enabled either way.
+                // swallowed.
                 FIOCR1.Process_Abort(myThread);
                 myAbort = true;
             }
@@ -1064,9 +1064,8 @@ namespace CSharp
             }
             finally
             {
-                // Buttons are re-enabled here while the threaded method's loop may still be
-                // spinning. Its finally block re-enables them again when the thread ends.
-                EnableButtons(true);
+                // The buttons stay disabled while the threaded method's loop still spins; its
+                // finally block re-enables them when the thread ends.
                 Cursor.Current = Cursors.Arrow;
             }
         }
@@ -1126,21 +1125,30 @@ namespace CSharp
         }
 
         /// <summary>
-        /// This path has no try/catch, unlike the others. A load or recognition failure propagates
-        /// out of the click handler, and the cursor is not reset.
+        /// A load or recognition failure is shown with its own message, and the cursor is reset.
         /// </summary>
         private void Process_File()
         {
             int intWidth = this.PictureBox1.Width;
             int intHeight = this.PictureBox1.Height;
             Cursor.Current = Cursors.WaitCursor;
-            FIOCR1.LoadPictureBox(myFileName);
-            FIOCR1.PictureBox.ScaleImage(intWidth, intHeight);
-            Application.DoEvents();
-            FIOCR1.Process();
-            PictureBox2.Image = FIOCR1.DemoResults;
-            MessageBox.Show(FIOCR1.Text);
-            Cursor.Current = Cursors.Arrow;
+            try
+            {
+                FIOCR1.LoadPictureBox(myFileName);
+                FIOCR1.PictureBox.ScaleImage(intWidth, intHeight);
+                Application.DoEvents();
+                FIOCR1.Process();
+                PictureBox2.Image = FIOCR1.DemoResults;
+                MessageBox.Show(FIOCR1.Text);
+            }
+            catch (Exception exc)
+            {
+                MessageBox.Show("Error opening file. " + exc.Message);
+            } 
+            finally 
+            {
+                Cursor.Current = Cursors.Arrow;
+            }
         }
 
         /// <summary>

@@ -336,7 +336,7 @@ namespace CSharp.Tests
         }
 
         [Fact]
-        public void Errors_NothingSelected_ZoneNotANumber_FileNotAnImage()
+        public void Errors_NothingSelected_ZoneNotANumber_FileNotAnImage_OpenedFileGone()
         {
             string notAnImage = Path.Combine(Path.GetTempPath(), "csharp-tests-not-an-image.png");
             File.WriteAllText(notAnImage, "not an image");
@@ -352,6 +352,14 @@ namespace CSharp.Tests
                 Image before = form.PictureBox1.Image;
                 Assert.StartsWith("Error opening file. ", OpenThroughDialog(form, notAnImage).Single());
                 Assert.Same(before, form.PictureBox1.Image);
+
+                string gone = Path.Combine(Path.GetTempPath(), "csharp-tests-gone.tif");
+                File.Copy("Sample1.TIF", gone, true);
+                Assert.Empty(OpenThroughDialog(form, gone));
+                File.Delete(gone);
+                form.cbxThreaded.Checked = false;
+                Assert.StartsWith("Error opening file. ", Messages(form.cbProcessFile.PerformClick).Single());
+                Assert.Equal(Cursors.Arrow, Cursor.Current);
             }
         }
     }
