@@ -253,7 +253,7 @@ Public Class Form1
                 MsgBox(FIOCR1.Text)
             End If
         Catch ex As System.Exception
-            MsgBox("Nothing selected. Select text with your mouse, and click Process")
+            MsgBox("Error opening file. " & ex.Message)
         Finally
             EnableButtons(True)
             Cursor.Current = Cursors.Arrow
@@ -262,7 +262,8 @@ Public Class Form1
 
     ''' <summary>
     ''' myAbort is set only if Process_Abort returns without throwing. Any exception is
-    ''' swallowed, and the buttons are re-enabled either way.
+    ''' swallowed. The buttons stay disabled until the threaded method's loop ends and its
+    ''' Finally block re-enables them.
     ''' </summary>
     Private Sub Process_Abort()
         Try
@@ -270,7 +271,6 @@ Public Class Form1
             myAbort = True
         Catch ex As Exception
         Finally
-            EnableButtons(True)
             Cursor.Current = Cursors.Arrow
         End Try
     End Sub
@@ -316,13 +316,18 @@ Public Class Form1
         Dim myHeight = PictureBox1.Height
         Cursor.Current = Cursors.WaitCursor
         ProgressBar1.Value = 0
-        FIOCR1.LoadPictureBox(myFileName)
-        FIOCR1.PictureBox.ScaleImage(myWidth, myHeight)
-        Application.DoEvents()
-        FIOCR1.Process()
-        PictureBox2.Image = FIOCR1.DemoResults
-        MsgBox(FIOCR1.Text)
-        Cursor.Current = Cursors.Arrow
+        Try
+            FIOCR1.LoadPictureBox(myFileName)
+            FIOCR1.PictureBox.ScaleImage(myWidth, myHeight)
+            Application.DoEvents()
+            FIOCR1.Process()
+            PictureBox2.Image = FIOCR1.DemoResults
+            MsgBox(FIOCR1.Text)
+        Catch ex As System.Exception
+            MsgBox("Error opening file. " & ex.Message)
+        Finally
+            Cursor.Current = Cursors.Arrow
+        End Try
     End Sub
 
 #Region "Picture Control Functions"
