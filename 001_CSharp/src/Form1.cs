@@ -1144,8 +1144,8 @@ namespace CSharp
             catch (Exception exc)
             {
                 MessageBox.Show("Error opening file. " + exc.Message);
-            } 
-            finally 
+            }
+            finally
             {
                 Cursor.Current = Cursors.Arrow;
             }
