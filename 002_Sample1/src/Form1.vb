@@ -99,7 +99,7 @@ Public Class Form1
     Private Sub BuyNow()
         Dim RK As RegistryKey
         Dim SubKeyName As String = "SOFTWARE\\Digital River\\SoftwarePassport\\File Innovations\\OCR.Net Components\\0"
-        Dim StoreURL As String = CType(Nothing, String)
+        Dim StoreURL As String = Nothing
 
         RK = Registry.LocalMachine.OpenSubKey(SubKeyName)
         If (RK Is Nothing) Then RK = Registry.CurrentUser.OpenSubKey(SubKeyName)
